@@ -42,6 +42,7 @@ Public Class Backup
             End If
 
             CarregarDadosEmpresaAoIniciar()
+            BuscarLocais()
 
             txtServidor.Text = My.Settings.Local_Servidor
             txtNomeBancoDados.Text = My.Settings.Nome_Banco

@@ -33,8 +33,7 @@ Public Class Form1
 
 
     Public Sub msgRetornoBackup()
-
-
+        MsgBox("Backup realizado com sucesso!")
     End Sub
 
     Public Function Backup()
@@ -205,6 +204,11 @@ Public Class Form1
         txtDescricao.Text = ""
         txtObs.Text = ""
 
+        Return True
+    End Function
+
+    Public Function reiniciarTotasConfiguracoes()
+        Application.Restart()
         Return True
     End Function
 
@@ -607,7 +611,7 @@ Marque a opção Usar Codigo já existente!")
 
         ' The stored setting, not the database, chooses the path. A non-empty NumCadCaixa updates
         ' this computer's row, keyed by machine name, and clears Monitorado and NomeSat; an empty
-        ' one inserts a row. If no row has this machine name, the UPDATE changes nothing and the
+        ' one inserts a row. Either way the number is kept in NumCadCaixa afterwards. If no row has this machine name, the UPDATE changes nothing and the
         ' success message still shows.
         If My.Settings.NumCadCaixa <> "" Then
 
@@ -634,11 +638,13 @@ Marque a opção Usar Codigo já existente!")
                 con.Dispose()
             End Try
             MsgBox("Caixa Alterado com Sucesso!")
+            My.Settings.NumCadCaixa = txtNumeroCadastroCaixa.Text
+            My.Settings.Save()
             con.Dispose()
             con.Dispose()
         End If
 
-        ' The setting is not changed above, so at most one branch runs per call.
+        ' The setting stays non-empty above, so at most one branch runs per call.
         If My.Settings.NumCadCaixa = "" Then
 
             Call gerar_Id_Unica("tblCadastroCaixa")
@@ -673,6 +679,8 @@ Marque a opção Usar Codigo já existente!")
             End Try
 
             MsgBox("Caixa Gravado com Sucesso!")
+            My.Settings.NumCadCaixa = txtNumeroCadastroCaixa.Text
+            My.Settings.Save()
             con.Dispose()
             con.Dispose()
 

@@ -237,8 +237,7 @@ update tblConfiguracaoSat set  Definicao = @Definicao where Descricao = @Nomecon
     End Sub
 
     Private Sub btnReiniciar_Click(sender As Object, e As EventArgs) Handles btnReiniciar.Click
-
-
+        Application.Restart()
     End Sub
 
     Private Sub btnSairSistema_Click(sender As Object, e As EventArgs) Handles btnSairSistema.Click
