@@ -611,8 +611,8 @@ Marque a opção Usar Codigo já existente!")
 
         ' The stored setting, not the database, chooses the path. A non-empty NumCadCaixa updates
         ' this computer's row, keyed by machine name, and clears Monitorado and NomeSat; an empty
-        ' one inserts a row. Either way the number is kept in NumCadCaixa afterwards. If no row has this machine name, the UPDATE changes nothing and the
-        ' success message still shows.
+        ' one inserts a row. If no row has this machine name, the UPDATE changes nothing and the
+        ' success message still shows. Either way the number is kept in NumCadCaixa afterwards.
         If My.Settings.NumCadCaixa <> "" Then
 
             strCmdAlterar = "UPDATE tblCadastroCaixa  SET NumCadCaixa = @NumCadCaixa,
