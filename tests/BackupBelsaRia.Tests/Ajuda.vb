@@ -105,10 +105,7 @@ Friend Module Ajuda
         End Try
         ' Under Mono a closed box leaves messages behind; without this, the next box may end at once.
         Dim fim As Date = Now.AddMilliseconds(200)
-        While Now < fim
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
+        Esperar(Function() Now >= fim)
         Return textos
     End Function
 
