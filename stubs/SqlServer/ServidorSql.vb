@@ -348,6 +348,7 @@ Module ServidorSql
                     Throw New ErroSql(3201, "Cannot open backup device '" & caminho & "'. Operating system error 3(The system cannot find the path specified.).")
                 End If
                 IO.File.Copy(arquivo, destino, True)
+                IO.File.SetLastWriteTime(destino, DateTime.Now)
             Else
                 Consultar(Traduzir(sql), parametros, w, tokenDone)
                 Return
