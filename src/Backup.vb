@@ -278,7 +278,7 @@ Public Class Backup
         Try
             Try
                 ' Folders are stored in one setting joined by vbNewLine. The first entry has no
-                ' leading separator, which btnExcluir relies on.
+                ' leading separator, which FazerBackup relies on.
                 If My.Settings.PastasBackupSistema = "" Then
                     My.Settings.PastasBackupSistema = txtPastaSalvar.Text
                 Else : My.Settings.PastasBackupSistema = My.Settings.PastasBackupSistema & vbNewLine & txtPastaSalvar.Text
@@ -334,6 +334,9 @@ Public Class Backup
 
             End If
         Catch ex As Exception
+            ' Shown by Timer1_Tick, as the message of a backup that ran.
+            My.Settings.TelaMensagem = "Não foi possivel realizar o backup, erro: " & ex.Message
+            My.Settings.Save()
         End Try
 
         Return False
@@ -347,15 +350,16 @@ Public Class Backup
             strCmdAlterar = "backup database @banco TO DISK = @disco"
 
 
-            ' strCon is a field built from My.Settings when the form is constructed. Connection
-            ' values saved with Gravar reach backups only after the program restarts.
+            ' strCon is built again from My.Settings, so connection values saved with Gravar, or
+            ' read from the access file at start, reach the next backup.
+            strCon = "server = " & My.Settings.Local_Servidor & ";database = " & My.Settings.Nome_Banco & "; uid = " & My.Settings.Usuario_Banco & "; pwd = " & My.Settings.Senha_Banco & ";Pooling=true; Min Pool Size=0;Max Pool Size=100"
             con = New SqlConnection(strCon)
             Cmd = New SqlCommand(strCmdAlterar, con)
             Cmd.Parameters.AddWithValue("@banco", banco)
-            ' The name is the folder, then the text of txtNomeBancoDados, then a 14-digit
+            ' The name is the folder, then the name of the database backed up, then a 14-digit
             ' timestamp with the year first, then .BAK. Names for the same database therefore sort
             ' by creation time.
-            Cmd.Parameters.AddWithValue("@disco", My.Settings.pastaBackup & "\" & txtNomeBancoDados.Text & dataScript & ".BAK")
+            Cmd.Parameters.AddWithValue("@disco", My.Settings.pastaBackup & "\" & banco & dataScript & ".BAK")
             ' 9000 seconds is 2.5 hours, to allow for large databases.
             Cmd.CommandTimeout = 9000
             Try
@@ -406,11 +410,12 @@ Public Class Backup
             lblHora.Text = Now.ToString("HH:mm:ss")
             ' This is set once, on the first tick. For example, a start at 14:32:17 gives "14:33",
             ' so the first backup runs at 14:33:00, and the daily one runs at the configured time
-            ' after that.
+            ' after that. Once run, "Feito" never matches the clock again.
             If primeiroBackup = "" Then
                 primeiroBackup = Now.AddMinutes(1).ToString("HH:mm")
             End If
             If primeiroBackup & ":00" = lblHora.Text Then
+                primeiroBackup = "Feito"
                 trdLimparDB = New Threading.Thread(AddressOf FazerBackup)
                 trdLimparDB.IsBackground = True
                 trdLimparDB.Start()
@@ -492,11 +497,9 @@ Public Class Backup
                 If txtPastaSalvar.Text = "" Then
                     My.Settings.PastasBackupSistema = ""
                 Else
-                    ' The first Replace removes any entry except the first one, together with the
-                    ' newline before it. The second removes the first entry, together with the
-                    ' newline after it.
-                    My.Settings.PastasBackupSistema = Replace(My.Settings.PastasBackupSistema, vbNewLine & txtPastaSalvar.Text, "")
-                    My.Settings.PastasBackupSistema = Replace(My.Settings.PastasBackupSistema, txtPastaSalvar.Text & vbNewLine, "")
+                    ' Each line is one folder: only the lines equal to the path are removed, with
+                    ' their newlines, so a lone entry goes too and longer paths stay whole.
+                    My.Settings.PastasBackupSistema = Join(Array.FindAll(Split(My.Settings.PastasBackupSistema, vbNewLine), Function(pasta) pasta <> txtPastaSalvar.Text), vbNewLine)
 
 
                 End If

@@ -46,7 +46,7 @@ Public Class Form1
         If backupSql() = True Then
             If apagarArquivoPastaCop() = True Then
 
-                If My.Settings.pastaBackup <> "" Then
+                If My.Settings.PastaBackupCop <> "" Then
                     copiarBackup()
                 End If
 
@@ -98,23 +98,28 @@ Public Class Form1
 
     Public Function apagarArquivoPastaCop()
 
-        Dim minhaPastaCop As New System.IO.DirectoryInfo(My.Settings.PastaBackupCop)
-        Dim meusArquivosCop() As System.IO.FileInfo
-        meusArquivosCop = minhaPastaCop.GetFiles
+        ' An empty or missing copy folder leaves nothing to prune, as in apagarArquivo.
+        Try
+            Dim minhaPastaCop As New System.IO.DirectoryInfo(My.Settings.PastaBackupCop)
+            Dim meusArquivosCop() As System.IO.FileInfo
+            meusArquivosCop = minhaPastaCop.GetFiles
 
-        For Each sArquivo As System.IO.FileInfo In meusArquivosCop
+            For Each sArquivo As System.IO.FileInfo In meusArquivosCop
 
-            'EXIBE NA CONSOLE, APENAS PARA FINS DE TESTE E COMPROVAÇÃO
-            System.Console.WriteLine(sArquivo.Name)
+                'EXIBE NA CONSOLE, APENAS PARA FINS DE TESTE E COMPROVAÇÃO
+                System.Console.WriteLine(sArquivo.Name)
 
-            Dim t As TimeSpan = DateTime.Now.Subtract(sArquivo.LastWriteTime)
+                Dim t As TimeSpan = DateTime.Now.Subtract(sArquivo.LastWriteTime)
 
-            System.Console.WriteLine(t.Days)
+                System.Console.WriteLine(t.Days)
 
-            If t.Days > My.Settings.diasBackup Then
-                sArquivo.Delete()
-            End If
-        Next
+                If t.Days > My.Settings.diasBackup Then
+                    sArquivo.Delete()
+                End If
+            Next
+        Catch x As Exception
+
+        End Try
         Return True
     End Function
 
@@ -137,9 +142,8 @@ Public Class Form1
                 ' With pastaBackup "C:\Bkp", the file "C:\Bkp\COMERCIAL140509.BAK" becomes
                 ' "\COMERCIAL140509.BAK" and is copied to PastaBackupCop & "\COMERCIAL140509.BAK".
                 ' PastaBackupCop must therefore end in a backslash exactly when pastaBackup does.
-                ' File.Copy does not overwrite, so a name already in the copy folder throws, and
-                ' the catch ends the loop; files after it are not copied on this run.
-                File.Copy(My.Settings.pastaBackup + LocalBackup(d), My.Settings.PastaBackupCop + LocalBackup(d))
+                ' A name already in the copy folder is overwritten with the current file.
+                File.Copy(My.Settings.pastaBackup + LocalBackup(d), My.Settings.PastaBackupCop + LocalBackup(d), True)
             Next
         Catch ex As Exception
 
@@ -163,14 +167,16 @@ Public Class Form1
         Cmd = New SqlClient.SqlCommand(strCmdAlterar, con)
         Try
             con.Open()  ' tenta abrir o cdn
-            ' ExecuteNonQuery waits for the whole backup within the default 30-second command
-            ' timeout; a longer backup ends in an exception and the method returns False.
+            ' 9000 seconds is 2.5 hours, as in Backup, so a large database is not cut off after
+            ' the default 30 seconds.
+            Cmd.CommandTimeout = 9000
             Cmd.ExecuteNonQuery()
 
 
             msgRetornoBackup()
             Return True
         Catch ex As Exception
+            MsgBox("Não foi possivel realizar o backup, erro:" & vbCrLf & ex.ToString, MsgBoxStyle.Information, "Erro no Backup")
             Return False
         Finally
             con.Dispose()
@@ -220,7 +226,7 @@ Public Class Form1
 
     Private Function AlterarConfiguracao() As Boolean
 
-        ' An empty description skips the update but still returns True, so btnGravar shows the
+        ' An empty description skips the update and returns False, so btnGravar shows no
         ' success message.
         If Not txtDescricao.Text = "" Then
 
@@ -247,7 +253,8 @@ Public Class Form1
                 con.Dispose()
             End Try
 
-
+        Else
+            Return False
         End If
 
         Return True
@@ -288,7 +295,8 @@ Public Class Form1
 
             Catch ex As Exception
                 MessageBox.Show("Erro", "", MessageBoxButtons.OK)
-
+                ConConsulta.Close()
+                Return False
             End Try
 
             ' lin is the index of the item just added; it matches i only because
@@ -337,7 +345,8 @@ Public Class Form1
 
                 Catch ex As Exception
                     MessageBox.Show("Erro", "", MessageBoxButtons.OK)
-
+                    ConConsulta.Close()
+                    Return False
                 End Try
 
                 Dim lin As Integer = 0
@@ -423,7 +432,7 @@ Public Class Form1
 
                     txtDescricao.Text = dr.Item("Descricao").ToString()
                     txtDefinicao.Text = dr.Item("definicao").ToString()
-                    txtObs.Text = dr.Item("Obs")
+                    txtObs.Text = dr.Item("Obs").ToString()
 
                     Return (True)
                 Else
@@ -584,6 +593,7 @@ Public Class Form1
 
             Dim Quantidade_Numero_Caixa As String
             Quantidade_Numero_Caixa = dr.Item("Quantidade_Numero_Caixa").ToString()
+            con.Close()
             If Quantidade_Numero_Caixa = "0" Then
 
                 Return True
@@ -675,6 +685,7 @@ Marque a opção Usar Codigo já existente!")
             Catch ex As Exception
                 MsgBox("Não foi possivel conectar ao banco de dados, erro:" & vbCrLf & ex.ToString,
                        MsgBoxStyle.Information, "Erro ao Conectar")
+                con.Dispose()
                 Return False
             End Try
 
@@ -794,7 +805,7 @@ Marque a opção Usar Codigo já existente!")
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        lblHora.Text = Now.ToString("ddMMddyyyyHHmmss")
+        lblHora.Text = Now.ToString("ddMMyyyyHHmmss")
 
     End Sub
 

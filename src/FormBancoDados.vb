@@ -82,7 +82,7 @@ Public Class FormBancoDados
         End If
 
         ' With an empty path the StreamWriter constructor throws ArgumentException, and the
-        ' handler in btnGravar_Click absorbs it.
+        ' handler in btnGravar_Click shows it.
         Dim writer As New IO.StreamWriter(ArquivoSalvarNomeHostERetaguardaDados)
         writer.WriteLine(CriptografiaDoSistema.CriptografarArquivo(txbLocalServidor.Text))
         writer.WriteLine(CriptografiaDoSistema.CriptografarArquivo(txbNomeBancoDados.Text))
@@ -164,8 +164,8 @@ Public Class FormBancoDados
 
     Private Sub btnGravar_Click(sender As Object, e As EventArgs) Handles btnGravar.Click
 
-        ' Every failure here is swallowed without a message. The only sign of success is
-        ' lblInforme becoming visible.
+        ' A failure shows its error in a message. The only sign of success is lblInforme
+        ' becoming visible.
         Try
             My.Settings.Save()
             RegistrarAcessoAoBanco()
@@ -179,7 +179,7 @@ Public Class FormBancoDados
             lblInforme.Text = "Novo banco Gravado com sucesso! Click Reiniciar."
 
         Catch ex As Exception
-
+            MsgBox("Não foi possivel gravar o acesso ao banco de dados, erro: " + vbNewLine + ex.ToString, MsgBoxStyle.Information, "Erro ao Gravar")
         End Try
 
     End Sub

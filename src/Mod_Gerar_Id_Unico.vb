@@ -44,6 +44,15 @@ Module Mod_Gerar_Id_Unico
                 qtdRetorno = dr("numero").ToString
                 Codigo_Id_Unico = numeroPadrao & CodCaixa & qtdRetorno
             End If
+            dr.Close()
+            ' After a row was deleted the count can fall on a number still in use: the next free one is taken.
+            Cmd.CommandText = "SELECT count(*) FROM " & tabela & " WHERE nomePc = @nomePc AND IdUnica = @IdUnica"
+            Cmd.Parameters.AddWithValue("@IdUnica", Codigo_Id_Unico)
+            While Cmd.ExecuteScalar() > 0
+                qtdRetorno = qtdRetorno + 1
+                Codigo_Id_Unico = numeroPadrao & CodCaixa & qtdRetorno
+                Cmd.Parameters("@IdUnica").Value = Codigo_Id_Unico
+            End While
         Catch ex As Exception
             Return False
         Finally

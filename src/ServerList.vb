@@ -81,7 +81,7 @@ Public Class ServerList
     ''' </summary>
     Public Function GetServerList(ByVal ServerType As SV_101_TYPES) As ArrayList
         Dim BufPointer As IntPtr
-        Dim CurPointer As Integer
+        Dim CurPointer As IntPtr
         ' A value of -1 asks the API to allocate a buffer large enough for every entry.
         Dim PreferedMaximumSize As Integer = -1
         Dim EntriesRead As Integer
@@ -102,19 +102,19 @@ Public Class ServerList
         If nStatus = ERROR_SUCCESS OrElse nStatus = ERROR_MORE_DATA _
           OrElse EntriesRead > 0 Then
 
-            ' Copy the IntPtr to an Integer for iterating
-            CurPointer = BufPointer.ToInt32()
+            ' Copy the IntPtr for iterating; it keeps its full width in a 64-bit process
+            CurPointer = BufPointer
 
             ' Loop through each server returned by NetApi and add it to the
             ' ArrayList
             For i = 0 To EntriesRead - 1
                 ' Copy found information to our structure
                 ServerInfo = CType(Marshal.PtrToStructure( _
-                  New IntPtr(CurPointer), GetType(SERVER_INFO_101)), _
+                  CurPointer, GetType(SERVER_INFO_101)), _
                   SERVER_INFO_101)
 
                 ' Move the pointer to the next record
-                CurPointer = CurPointer + Marshal.SizeOf(ServerInfo)
+                CurPointer = IntPtr.Add(CurPointer, Marshal.SizeOf(ServerInfo))
 
                 ' Add the found server name to the list
                 SIL.Add(ServerInfo.sv101_name)
@@ -124,7 +124,7 @@ Public Class ServerList
         ' Clean up the buffer allocated by NetApi to
         ' we don't cause memory leaks
         NetApiBufferFree(BufPointer)
-        CurPointer = 0
+        CurPointer = IntPtr.Zero
         GC.Collect()
 
         Return SIL

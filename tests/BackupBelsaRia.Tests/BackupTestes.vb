@@ -110,14 +110,23 @@ Public Class BackupTestes
     Sub B7_IncluirEExcluirPastas()
         NovasConfiguracoes()
         Dim janela As Backup = Aberta()
-        For Each pasta As String In {"/tmp/um", "/tmp/dois"}
+        For Each pasta As String In {"/tmp/um", "/tmp/dois", "/tmp/dois2"}
             janela.txtPastaSalvar.Text = pasta
             janela.btnIncluir.PerformClick()
         Next
-        Assert.Equal("/tmp/um" & vbNewLine & "/tmp/dois", janela.TextBox1.Text)
+        Assert.Equal("/tmp/um" & vbNewLine & "/tmp/dois" & vbNewLine & "/tmp/dois2", janela.TextBox1.Text)
+        ' Only the whole entry goes, not the start of a longer one; then the first, then the last one left.
+        janela.txtPastaSalvar.Text = "/tmp/dois"
+        janela.btnExcluir.PerformClick()
+        Assert.Equal("/tmp/um" & vbNewLine & "/tmp/dois2", Configuracoes.PastasBackupSistema)
         janela.txtPastaSalvar.Text = "/tmp/um"
         janela.btnExcluir.PerformClick()
-        Assert.Equal("/tmp/dois", Configuracoes.PastasBackupSistema)
+        Assert.Equal("/tmp/dois2", Configuracoes.PastasBackupSistema)
+        janela.txtPastaSalvar.Text = "/tmp/dois2"
+        janela.btnExcluir.PerformClick()
+        Assert.Equal("", janela.TextBox1.Text)
+        janela.txtPastaSalvar.Text = "/tmp/um"
+        janela.btnIncluir.PerformClick()
         janela.btnExcluir.PerformClick()
         Assert.Equal("", janela.TextBox1.Text)
         Fechar(janela)

@@ -41,15 +41,18 @@ Public Class Form1Testes
     Sub F6_NumeroDeOutroComputadorSoComGravarCodigoJaUsado()
         ApontarParaServidor()
         Consultar("INSERT INTO tblCadastroCaixa (NumeroPcTerminal, NumCadCaixa) VALUES (@p0, @p1)", "OUTRO-PC", "003")
+        ' This computer's second row, its first deleted: counting its rows alone gives 52 again.
+        Consultar("INSERT INTO tblCadastroCaixa (NumeroPcTerminal, NumCadCaixa, NomePc, IdUnica) VALUES (@p0, @p1, @p0, @p2)", Environment.MachineName, "009", "52")
         janela = New Form1
         Mensagens(AddressOf janela.Show)
         janela.txtNumeroCadastroCaixa.Text = "3"
         Assert.StartsWith("Já existe um caixa cadastrado com esse numero em outro computador.", Mensagens(AddressOf janela.btnCadastrar.PerformClick).Single)
-        Assert.Equal(1, Consultar("SELECT * FROM tblCadastroCaixa").Rows.Count)
+        Assert.Equal(1, Consultar("SELECT * FROM tblCadastroCaixa WHERE NumCadCaixa = @p0", "003").Rows.Count)
         janela.ckbxCodigoJaUsado.Checked = True
         Assert.Equal({"Caixa Gravado com Sucesso!"}, Mensagens(AddressOf janela.btnCadastrar.PerformClick))
         Fechar(janela)
         Assert.Equal(2, Consultar("SELECT * FROM tblCadastroCaixa WHERE NumCadCaixa = @p0", "003").Rows.Count)
+        Assert.Equal(2, Consultar("SELECT DISTINCT IdUnica FROM tblCadastroCaixa WHERE NomePc = @p0", Environment.MachineName).Rows.Count)
     End Sub
 
     <Fact>
@@ -64,6 +67,10 @@ Public Class Form1Testes
         Assert.Equal({"Impressora"}, Listados(janela))
         janela.txbPesquisar.Text = "nada"
         janela.btnPesquisar.PerformClick()
+        Assert.Empty(Listados(janela))
+        ' The database refuses: the error is shown and the window stays.
+        Configuracoes.Senha_Banco = "errada"
+        Assert.Equal({"Erro"}, Mensagens(AddressOf janela.btnPesquisar.PerformClick))
         Assert.Empty(Listados(janela))
         Fechar(janela)
     End Sub
@@ -123,15 +130,32 @@ Public Class Form1Testes
         Dim antigo As String = IO.Path.Combine(pasta, "antigo.BAK")
         IO.File.WriteAllText(antigo, "")
         IO.File.SetLastWriteTime(antigo, Now.AddDays(-30))
+        ' Copied by an earlier backup and changed since.
+        IO.File.WriteAllText(IO.Path.Combine(pasta, "anterior.BAK"), "novo")
+        IO.File.WriteAllText(IO.Path.Combine(copia, "anterior.BAK"), "velho")
         Configuracoes.pastaBackup = pasta
         Configuracoes.PastaBackupCop = copia
         janela = Aberta()
         Assert.Equal({"Backup realizado com sucesso!"}, Mensagens(AddressOf janela.btnBackup.PerformClick))
         Fechar(janela)
         Assert.False(IO.File.Exists(antigo))
-        Dim feito As String = IO.Path.GetFileName(IO.Directory.GetFiles(pasta).Single)
+        Dim feito As String = IO.Path.GetFileName(IO.Directory.GetFiles(pasta, "COMERCIAL*").Single)
         Assert.Matches("^COMERCIAL\d{6}\.BAK$", feito)
         Assert.True(IO.File.Exists(IO.Path.Combine(copia, feito)))
+        Assert.Equal("novo", IO.File.ReadAllText(IO.Path.Combine(copia, "anterior.BAK")))
+    End Sub
+
+    <Fact>
+    Sub F9_SemPastaDeCopiaSoGravaEOErroEhMostrado()
+        ApontarParaServidor()
+        Dim pasta As String = PastaNova()
+        Configuracoes.pastaBackup = pasta
+        janela = Aberta()
+        Assert.Equal({"Backup realizado com sucesso!"}, Mensagens(AddressOf janela.btnBackup.PerformClick))
+        Assert.Single(IO.Directory.GetFiles(pasta))
+        Configuracoes.pastaBackup = IO.Path.Combine(pasta, "nao-existe")
+        Assert.StartsWith("Não foi possivel realizar o backup, erro:", Mensagens(AddressOf janela.btnBackup.PerformClick).Single)
+        Fechar(janela)
     End Sub
 
     <Fact>

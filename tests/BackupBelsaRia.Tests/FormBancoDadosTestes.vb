@@ -28,7 +28,7 @@ Public Class FormBancoDadosTestes
         janela.txbUsuarioBancoDados.Text = "usuario2"
         janela.txbSenhaBancoDados.Text = "senha2"
         ' Without Usar_BancoDados_Diferentes "S" there is no access file to write or read.
-        janela.btnGravar.PerformClick()
+        Mensagens(AddressOf janela.btnGravar.PerformClick)
         Assert.False(janela.lblInforme.Visible)
         Assert.False(janela.DescriptografarAcessobancoDados())
         Configuracoes.Usar_BancoDados_Diferentes = "S"
