@@ -1,4 +1,4 @@
-' The main window, Backup: jobs B1 to B9.
+' The main window, Backup.
 Public Class BackupTestes
 
     ''' <summary>Opens the window as the program does (it hides itself in the tray), then shows it
@@ -12,7 +12,7 @@ Public Class BackupTestes
     End Function
 
     <Fact>
-    Sub B1_AoIniciarMostraAEmpresaECarregaAConfiguracaoGeral()
+    Sub AoIniciarMostraAEmpresaECarregaAConfiguracaoGeral()
         ApontarParaServidor()
         Consultar("INSERT INTO tblDadosEmpresa (CodigoEmpresa, RasaoSocial, CnpjEmpresa) VALUES (1, @p0, @p1)", "Mercado Belsa", "12.345.678/0001-90")
         Consultar("INSERT INTO tblConfiguracaoGeral (Descricao, Definicao, Obs) VALUES (@p0, @p1, ''), (@p2, @p3, '')", "Impressora", "EPSON", "HoraBackup", "23:30")
@@ -24,7 +24,7 @@ Public Class BackupTestes
     End Sub
 
     <Fact>
-    Sub B1_BancoRecusadoDeixaORestoDaJanelaCarregado()
+    Sub BancoRecusadoDeixaORestoDaJanelaCarregado()
         ApontarParaServidor()
         Configuracoes.Senha_Banco = "errada"
         Configuracoes.HoraBackup = "06:15"
@@ -37,7 +37,7 @@ Public Class BackupTestes
     End Sub
 
     <Fact>
-    Sub B2_MinimizarEscondeEDuploCliqueNaBandejaMostra()
+    Sub MinimizarEscondeEDuploCliqueNaBandejaMostra()
         NovasConfiguracoes()
         Dim janela As Backup = Aberta()
         janela.btnMinimizar.PerformClick()
@@ -48,7 +48,7 @@ Public Class BackupTestes
     End Sub
 
     <Fact>
-    Sub B3_ConfigurarLigaEDesligaOGrupo()
+    Sub ConfigurarLigaEDesligaOGrupo()
         NovasConfiguracoes()
         Dim janela As Backup = Aberta()
         janela.btnConfigurar.PerformClick()
@@ -59,7 +59,7 @@ Public Class BackupTestes
     End Sub
 
     <Fact>
-    Sub B4_EscolherServidorListaSeusBancosOuAvisa()
+    Sub EscolherServidorListaSeusBancosOuAvisa()
         ApontarParaServidor()
         Dim janela As Backup = Aberta()
         janela.btnConfigurar.PerformClick()
@@ -76,7 +76,7 @@ Public Class BackupTestes
     End Sub
 
     <Fact>
-    Sub B5_TestarConectaOuMostraOErro()
+    Sub TestarConectaOuMostraOErro()
         ApontarParaServidor()
         Dim janela As Backup = Aberta()
         janela.btnConfigurar.PerformClick()
@@ -89,7 +89,7 @@ Public Class BackupTestes
     End Sub
 
     <Fact>
-    Sub B6_GravarGuardaAsConfiguracoes()
+    Sub GravarGuardaAsConfiguracoes()
         ApontarParaServidor()
         Dim janela As Backup = Aberta()
         janela.btnConfigurar.PerformClick()
@@ -107,7 +107,7 @@ Public Class BackupTestes
     End Sub
 
     <Fact>
-    Sub B7_IncluirEExcluirPastas()
+    Sub IncluirEExcluirPastas()
         NovasConfiguracoes()
         Dim janela As Backup = Aberta()
         For Each pasta As String In {"/tmp/um", "/tmp/dois", "/tmp/dois2"}
@@ -133,7 +133,7 @@ Public Class BackupTestes
     End Sub
 
     <Fact>
-    Sub B8_BackupGravaNaPastaEApagaOsAntigos()
+    Sub BackupGravaNaPastaEApagaOsAntigos()
         ApontarParaServidor()
         Dim pasta As String = PastaNova()
         Dim antigo As String = IO.Path.Combine(pasta, "antigo.BAK")
@@ -155,7 +155,7 @@ Public Class BackupTestes
     End Sub
 
     <Fact>
-    Sub B9_RelogioAndaESairFecha()
+    Sub RelogioAndaESairFecha()
         NovasConfiguracoes()
         Dim janela As Backup = Aberta()
         Disparar(janela, "Timer1_Tick", EventArgs.Empty)

@@ -1,4 +1,4 @@
-' Form1, system configuration and cashier registration: jobs F1 to F10.
+' Form1, system configuration and cashier registration.
 Public Class Form1Testes
     Private janela As Form1
 
@@ -15,7 +15,7 @@ Public Class Form1Testes
     End Function
 
     <Fact>
-    Sub F1_F6_CadastrarGravaOCaixaDepoisAlteraOMesmo()
+    Sub CadastrarGravaOCaixaDepoisAlteraOMesmo()
         ApontarParaServidor()
         janela = New Form1
         Assert.Equal({"Não foi Cadastrado o numero do caixa. or favor cadastre o numero do caixa com 3 digito.", "por favor cadastre o numero do caixa!"},
@@ -38,7 +38,7 @@ Public Class Form1Testes
     End Sub
 
     <Fact>
-    Sub F6_NumeroDeOutroComputadorSoComGravarCodigoJaUsado()
+    Sub NumeroDeOutroComputadorSoComGravarCodigoJaUsado()
         ApontarParaServidor()
         Consultar("INSERT INTO tblCadastroCaixa (NumeroPcTerminal, NumCadCaixa) VALUES (@p0, @p1)", "OUTRO-PC", "003")
         ' This computer's second row, its first deleted: counting its rows alone gives 52 again.
@@ -56,7 +56,7 @@ Public Class Form1Testes
     End Sub
 
     <Fact>
-    Sub F2_PesquisarListaTodasOuAsQueContemOTexto()
+    Sub PesquisarListaTodasOuAsQueContemOTexto()
         ApontarParaServidor()
         Consultar("INSERT INTO tblConfiguracaoGeral (Descricao, Definicao, Obs) VALUES (@p0, @p1, @p2), (@p3, @p4, @p5)", "HoraBackup", "23:30", "Hora do backup", "Impressora", "EPSON", "Cupom")
         janela = Aberta()
@@ -76,7 +76,7 @@ Public Class Form1Testes
     End Sub
 
     <Fact>
-    Sub F3_F4_AbrirEGravarUmaConfiguracao()
+    Sub AbrirEGravarUmaConfiguracao()
         ApontarParaServidor()
         Consultar("INSERT INTO tblConfiguracaoGeral (Descricao, Definicao, Obs) VALUES (@p0, @p1, @p2)", "HoraBackup", "23:30", "Hora do backup")
         janela = Aberta()
@@ -92,7 +92,7 @@ Public Class Form1Testes
     End Sub
 
     <Fact>
-    Sub F7_NumeroDoCaixaSoDigitosComTresAlgarismos()
+    Sub NumeroDoCaixaSoDigitosComTresAlgarismos()
         NovasConfiguracoes()
         janela = New Form1
         Dim tecla As New KeyPressEventArgs("a"c)
@@ -111,7 +111,7 @@ Public Class Form1Testes
     End Sub
 
     <Fact>
-    Sub F8_PerfilGravadoNoBancoENasConfiguracoes()
+    Sub PerfilGravadoNoBancoENasConfiguracoes()
         ApontarParaServidor()
         Consultar("INSERT INTO tblDadosEmpresa (CodigoEmpresa, RasaoSocial, CnpjEmpresa, PerfilEstabelecimento) VALUES (1, @p0, @p1, @p2)", "Mercado Belsa", "1", "Bar,Restaurante")
         janela = Aberta()
@@ -123,7 +123,7 @@ Public Class Form1Testes
     End Sub
 
     <Fact>
-    Sub F9_BackupGravaCopiaEAvisa()
+    Sub BackupGravaCopiaEAvisa()
         ApontarParaServidor()
         Dim pasta As String = PastaNova()
         Dim copia As String = PastaNova()
@@ -146,7 +146,7 @@ Public Class Form1Testes
     End Sub
 
     <Fact>
-    Sub F9_SemPastaDeCopiaSoGravaEOErroEhMostrado()
+    Sub SemPastaDeCopiaSoGravaEOErroEhMostrado()
         ApontarParaServidor()
         Dim pasta As String = PastaNova()
         Configuracoes.pastaBackup = pasta
@@ -159,7 +159,7 @@ Public Class Form1Testes
     End Sub
 
     <Fact>
-    Sub F10_SairFecha()
+    Sub SairFecha()
         NovasConfiguracoes()
         janela = Aberta()
         janela.Hide()

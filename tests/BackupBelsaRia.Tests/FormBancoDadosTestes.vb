@@ -1,9 +1,9 @@
-' FormBancoDados, database access: jobs D1 to D4.
+' FormBancoDados, database access.
 Public Class FormBancoDadosTestes
     Const ArquivoAcesso As String = "C:\Taltedex_\Banco\AcessoBancoDadosSistema.txt"
 
     <Fact>
-    Sub D1_TestarConectaOuMostraOErro()
+    Sub TestarConectaOuMostraOErro()
         ApontarParaServidor()
         Dim janela As New FormBancoDados
         janela.Show()
@@ -18,7 +18,7 @@ Public Class FormBancoDadosTestes
     End Sub
 
     <Fact>
-    Sub D2_D4_GravarCifradoELerDeVolta()
+    Sub GravarCifradoELerDeVolta()
         NovasConfiguracoes()
         IO.File.Delete(ArquivoAcesso)
         Dim janela As New FormBancoDados
@@ -43,7 +43,7 @@ Public Class FormBancoDadosTestes
     End Sub
 
     <Fact>
-    Sub D3_CancelarESairFecham()
+    Sub CancelarESairFecham()
         For Each manipulador As String In {"Button2_Click", "Button3_Click"}
             Dim janela As New FormBancoDados
             janela.Show()
