@@ -14,8 +14,7 @@ Public Class Backup
 
     Dim incluindo As Boolean
     Dim strCmdSalvar As String
-    Dim teste As String
-    Dim teste2 As String
+    Dim strConTeste As String
     Dim LocalServidor As String
     Dim NomeBanco As String
     Dim UsuarioBanco As String
@@ -216,13 +215,12 @@ Public Class Backup
             UsuarioBanco = txtUsuarioBanco.Text
             SenhaBanco = txtSenhaBanco.Text
 
-            teste = "server = " & txtServidor.Text & ";database = " & txtNomeBancoDados.Text & "; uid = " & txtUsuarioBanco.Text & "; pwd = " & txtSenhaBanco.Text & ""
-            teste2 = "server = " & LocalServidor & ";database = " & NomeBanco & "; uid = " & UsuarioBanco & "; pwd = " & SenhaBanco & ""
+            strConTeste = "server = " & LocalServidor & ";database = " & NomeBanco & "; uid = " & UsuarioBanco & "; pwd = " & SenhaBanco & ""
 
-            codigo = CInt(0)
+            codigo = 0
             Dim strCmd As String = "SELECT name FROM sys.databases WHERE name = @nome"
 
-            con = New SqlConnection(teste2)
+            con = New SqlConnection(strConTeste)
             Cmd = New SqlCommand(strCmd, con)
             Cmd.Parameters.AddWithValue("@nome", NomeBanco)
             Try

@@ -13,8 +13,7 @@ Public Class FormBancoDados
     'CRITERIOS DE PESQUISA E ORDENAÇÃO
     Dim incluindo As Boolean
     Dim strCmdSalvar As String
-    Dim teste As String
-    Dim teste2 As String
+    Dim strConTeste As String
 
     Dim LocalServidor As String
     Dim NomeBanco As String
@@ -37,13 +36,12 @@ Public Class FormBancoDados
         UsuarioBanco = txbUsuarioBancoDados.Text
         SenhaBanco = txbSenhaBancoDados.Text
 
-        teste = "server = " + txbLocalServidor.Text + ";database = " + txbNomeBancoDados.Text + "; uid = " + txbUsuarioBancoDados.Text + "; pwd = " + txbSenhaBancoDados.Text
-        teste2 = "server = " + LocalServidor + ";database = " + NomeBanco + "; uid = " + UsuarioBanco + "; pwd = " + SenhaBanco
+        strConTeste = "server = " + LocalServidor + ";database = " + NomeBanco + "; uid = " + UsuarioBanco + "; pwd = " + SenhaBanco
 
         codigo = 0
         Dim strCmdConsulta As String =
             "SELECT name FROM sys.databases WHERE name = @name"
-        con = New SqlConnection(teste2)
+        con = New SqlConnection(strConTeste)
         Cmd = New SqlCommand(strCmdConsulta, con)
         ' The database name goes in as a parameter, not as part of the query text.
         Cmd.Parameters.AddWithValue("@name", NomeBanco)
