@@ -25,7 +25,7 @@ Public Class Backup
     Dim lvwwCheia As Integer
     Dim strCmdAlterar As String
     Dim nomePc As String = System.Environment.MachineName
-    Private trdLimparDB As Thread
+    Private trdBackup As Thread
     Public Sub Centralizar_Form()
         ' Example: with Width 920, a frame border of 4 and the group 827 wide, (920 - 8 - 827) / 2
         ' = 42.5. Assigning this to the Integer Left rounds it to the even value, 42.
@@ -414,17 +414,17 @@ Public Class Backup
             End If
             If primeiroBackup & ":00" = lblHora.Text Then
                 primeiroBackup = "Feito"
-                trdLimparDB = New Threading.Thread(AddressOf FazerBackup)
-                trdLimparDB.IsBackground = True
-                trdLimparDB.Start()
+                trdBackup = New Threading.Thread(AddressOf FazerBackup)
+                trdBackup.IsBackground = True
+                trdBackup.Start()
             End If
             ' Matching is by exact text, so a run starts only on a tick whose clock reads the set
             ' HH:mm with seconds 00. The mask "00:00" makes the box hold text such as "23:30",
             ' which is compared with "23:30:00".
             If txtHorabackup.Text & ":00" = lblHora.Text Then
-                trdLimparDB = New Threading.Thread(AddressOf FazerBackup)
-                trdLimparDB.IsBackground = True
-                trdLimparDB.Start()
+                trdBackup = New Threading.Thread(AddressOf FazerBackup)
+                trdBackup.IsBackground = True
+                trdBackup.Start()
             End If
 
 
@@ -435,9 +435,9 @@ Public Class Backup
 
     Private Sub btnBackup_Click(sender As Object, e As EventArgs) Handles btnBackup.Click
         Try
-            trdLimparDB = New Threading.Thread(AddressOf FazerBackup)
-            trdLimparDB.IsBackground = True
-            trdLimparDB.Start()
+            trdBackup = New Threading.Thread(AddressOf FazerBackup)
+            trdBackup.IsBackground = True
+            trdBackup.Start()
         Catch ex As Exception
         End Try
     End Sub

@@ -567,15 +567,15 @@ Public Class Form1
             Return True
         End If
 
-        Dim pesqusaDadosEmpresa As String
+        Dim pesqusaNumeroCaixa As String
         ' Counts rows with this number on any other computer. COUNT(*) always yields one row, and
         ' "0" means the number is free or used only by this computer.
-        pesqusaDadosEmpresa = "select COUNT(*) as Quantidade_Numero_Caixa from tblCadastroCaixa  (NOLOCK) 
+        pesqusaNumeroCaixa = "select COUNT(*) as Quantidade_Numero_Caixa from tblCadastroCaixa  (NOLOCK) 
         where NumCadCaixa=@NumCadCaixa and not NumeroPcTerminal = @NumeroPcTerminal"
 
         con = New SqlClient.SqlConnection(strCon)
 
-        Cmd = New SqlClient.SqlCommand(pesqusaDadosEmpresa, con)
+        Cmd = New SqlClient.SqlCommand(pesqusaNumeroCaixa, con)
         Cmd.Parameters.AddWithValue("@NumCadCaixa", txtNumeroCadastroCaixa.Text)
         Cmd.Parameters.AddWithValue("@NumeroPcTerminal", txtNomePc.Text)
 

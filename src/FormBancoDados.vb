@@ -53,11 +53,11 @@ Public Class FormBancoDados
             ' an unknown database raises in Open and lands in the catch below.
             If dr.Read Then
                 If Not dr.Item("name") Is DBNull.Value Then
-                    Dim DocumentoSat = dr.Item("name").ToString
-                    If DocumentoSat = "" Then
+                    Dim nomeEncontrado = dr.Item("name").ToString
+                    If nomeEncontrado = "" Then
 
                     Else
-                        MsgBox("Conexão Com Banco " & DocumentoSat & " realizada com sucesso!")
+                        MsgBox("Conexão Com Banco " & nomeEncontrado & " realizada com sucesso!")
                     End If
                 End If
             End If

@@ -145,7 +145,7 @@ Public Class BackupTestes
         Configuracoes.PastasBackupSistema = pasta
         Dim janela As Backup = Aberta()
         janela.btnBackup.PerformClick()
-        Dim backup As Threading.Thread = GetType(Backup).GetField("trdLimparDB", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(janela)
+        Dim backup As Threading.Thread = GetType(Backup).GetField("trdBackup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(janela)
         Esperar(Function() Not backup.IsAlive)
         Fechar(janela)
         Assert.StartsWith("Ultimo Backup realizado dia " & Now.ToString("dd/MM/yyyy") & " Horario ", Configuracoes.TelaMensagem)
