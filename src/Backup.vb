@@ -75,7 +75,7 @@ Public Class Backup
         uid = " & My.Settings.Usuario_Banco & "; pwd = " & My.Settings.Senha_Banco
 
         ' This reads company code 1 and shows it as "razao - CNPJ".
-        Dim strCmd As String = "SELECT top 1 RasaoSocial, CnpjEmpresa FROM tblDadosEmpresa  (NOLOCK) where CodigoEmpresa =" & "'" & CInt(codigo) & "'"
+        Dim strCmd As String = "SELECT top 1 RasaoSocial, CnpjEmpresa FROM tblDadosEmpresa  (NOLOCK) where CodigoEmpresa =" & "'" & codigo & "'"
 
         Dim conn As New SqlConnection(strCon)
         Dim cmdEmpresa As New SqlCommand(strCmd, conn)

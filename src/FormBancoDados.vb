@@ -212,9 +212,9 @@ update tblConfiguracaoSat set  Definicao = @Definicao where Descricao = @Nomecon
         Cmd = New SqlCommand(CmdSalvar, con)
         ' Appending "" turns Nothing into an empty string, so AddWithValue never receives a null
         ' value.
-        Cmd.Parameters.AddWithValue("@Nomeconfiguracao", CStr(Nomeconfiguracao & ""))
-        Cmd.Parameters.AddWithValue("@Definicao", CStr(Definicao & ""))
-        Cmd.Parameters.AddWithValue("@Obs", CStr(Obs & ""))
+        Cmd.Parameters.AddWithValue("@Nomeconfiguracao", Nomeconfiguracao & "")
+        Cmd.Parameters.AddWithValue("@Definicao", Definicao & "")
+        Cmd.Parameters.AddWithValue("@Obs", Obs & "")
         Try
             con.Open()
             Cmd.ExecuteNonQuery()
