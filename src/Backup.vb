@@ -71,9 +71,6 @@ Public Class Backup
 
         Dim strCon As String = "server = " & My.Settings.Local_Servidor & ";database = " & My.Settings.Nome_Banco & ";uid = " & My.Settings.Usuario_Banco & "; pwd = " & My.Settings.Senha_Banco
 
-        Dim strCon2 As String = "server = " & My.Settings.Local_Servidor & ";database = " & My.Settings.Nome_Banco & ";
-        uid = " & My.Settings.Usuario_Banco & "; pwd = " & My.Settings.Senha_Banco
-
         ' This reads company code 1 and shows it as "razao - CNPJ".
         Dim strCmd As String = "SELECT top 1 RasaoSocial, CnpjEmpresa FROM tblDadosEmpresa  (NOLOCK) where CodigoEmpresa =" & "'" & codigo & "'"
 
@@ -118,7 +115,7 @@ Public Class Backup
         Try
 
 
-            Dim servers As New ArrayList
+            Dim servers As ArrayList
             Dim listaServidores As New ServerList
 
             servers = listaServidores.GetServerList(ServerList.SV_101_TYPES.SV_TYPE_WORKSTATION)
@@ -164,13 +161,11 @@ Public Class Backup
 
                 readerPesquisa = cmdPesquisa.ExecuteReader
 
-                Dim I As Integer = 0
                 Do While readerPesquisa.Read
                     Dim name As String = readerPesquisa("name")
                     If (name = "master" Or name = "tempdb" Or name = "model" Or name = "msdb") Then
                     Else
                         txtNomeBancoDados.Items.Add(name)
-                        I = I + 1
                     End If
                 Loop
 

@@ -127,14 +127,13 @@ Public Class Form1
 
         Try
 
-            Dim LocalBackup() As String = New String(-1) {}
-            Dim mudarpasta As String = ""
+            Dim LocalBackup() As String
 
             Dim PastaOrigem As String = My.Settings.pastaBackup
 
             LocalBackup = Directory.GetFiles(PastaOrigem) 'Diretorio local do Backup
             For i As Integer = 0 To LocalBackup.Length - 1
-                LocalBackup(i) = LocalBackup(i).Replace(PastaOrigem, mudarpasta)
+                LocalBackup(i) = LocalBackup(i).Replace(PastaOrigem, "")
             Next
 
             For d As Integer = 0 To LocalBackup.Length - 1
@@ -302,7 +301,6 @@ Public Class Form1
             ' lin is the index of the item just added; it matches i only because
             ' iniciarConfiguracao clears the list first.
             Dim lin As Integer = 0
-            Dim li As New ListViewItem
             For i As Integer = 0 To dsProd.Tables("tblConfiguracaoGeral").Rows.Count - 1
                 'GRAVANDO CODIGO NA COLUMA
                 With dsProd.Tables("tblConfiguracaoGeral").Rows(i)
@@ -350,7 +348,6 @@ Public Class Form1
                 End Try
 
                 Dim lin As Integer = 0
-                Dim li As New ListViewItem
                 For i As Integer = 0 To dsProd.Tables("tblConfiguracaoGeral").Rows.Count - 1
                     'GRAVANDO CODIGO NA COLUMA
                     With dsProd.Tables("tblConfiguracaoGeral").Rows(i)
@@ -414,8 +411,6 @@ Public Class Form1
 
             Dim pesqusaConfiguracao As String
             pesqusaConfiguracao = "SELECT *FROM tblConfiguracaoGeral  (NOLOCK) WHERE  id = @id"
-
-            Dim coleçao As New AutoCompleteStringCollection
 
             con = New SqlClient.SqlConnection(strCon)
             Cmd = New SqlClient.SqlCommand(pesqusaConfiguracao, con)
@@ -747,8 +742,6 @@ Marque a opção Usar Codigo já existente!")
         Try
 
             V_Strings = txt.Text.Replace(",", "").Replace(".", "")
-
-            If V_Strings.Equals("") Then V_Strings = ""
 
             V_Strings = V_Strings.PadLeft(3, "0")
 

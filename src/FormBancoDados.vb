@@ -96,9 +96,6 @@ Public Class FormBancoDados
     ''' </summary>
     Public Function DescriptografarAcessobancoDados()
         Dim Linha As String
-        Dim n As Integer = 0
-        Dim ValorTextoCriptografado As String = ""
-        Dim ValorDescriptografado As String = ""
         Dim AcessoBancoDadosSistema As String
 
         If My.Settings.Usar_BancoDados_Diferentes.ToUpper = "S" Then
