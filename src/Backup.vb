@@ -364,7 +364,6 @@ Public Class Backup
                 Return False
             Finally
                 con.Dispose()
-                con.Dispose()
             End Try
         Catch ex As Exception
         End Try

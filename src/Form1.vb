@@ -179,7 +179,6 @@ Public Class Form1
             Return False
         Finally
             con.Dispose()
-            con.Dispose()
 
         End Try
 
@@ -248,7 +247,6 @@ Public Class Form1
                 MsgBoxStyle.Information, "Erro ao Conectar")
                 Return False
             Finally
-                con.Dispose()
                 con.Dispose()
             End Try
 
@@ -440,7 +438,6 @@ Public Class Form1
             Catch ex As Exception
 
             Finally
-                con.Dispose()
                 con.Dispose()
             End Try
 
@@ -640,12 +637,10 @@ Marque a opção Usar Codigo já existente!")
                 Return False
             Finally
                 con.Dispose()
-                con.Dispose()
             End Try
             MsgBox("Caixa Alterado com Sucesso!")
             My.Settings.NumCadCaixa = txtNumeroCadastroCaixa.Text
             My.Settings.Save()
-            con.Dispose()
             con.Dispose()
         End If
 
@@ -687,7 +682,6 @@ Marque a opção Usar Codigo já existente!")
             MsgBox("Caixa Gravado com Sucesso!")
             My.Settings.NumCadCaixa = txtNumeroCadastroCaixa.Text
             My.Settings.Save()
-            con.Dispose()
             con.Dispose()
 
         End If
@@ -821,7 +815,6 @@ Marque a opção Usar Codigo já existente!")
                    MsgBoxStyle.Information, "Erro ao Conectar")
             Exit Sub
         Finally
-            con.Dispose()
             con.Dispose()
         End Try
 

@@ -220,7 +220,6 @@ update tblConfiguracaoSat set  Definicao = @Definicao where Descricao = @Nomecon
             Return False
         Finally
             con.Dispose()
-            con.Dispose()
         End Try
 
         Return True
