@@ -37,8 +37,7 @@ Public Class Backup
         Try
             Centralizar_Form()
             BuscarConfiguracaoGeral.CarregarConfiguracoesTextBoxPDV()
-            If FormBancoDados.DescriptografarAcessobancoDados Then
-            End If
+            FormBancoDados.DescriptografarAcessobancoDados()
 
             CarregarDadosEmpresaAoIniciar()
             BuscarLocais()
