@@ -374,13 +374,13 @@ Public Class Form1
 
     End Function
 
-    Private Function PesqConfiguracoesGerais() As Boolean
+    Private Function PesqCupomVenda() As Boolean
 
-        Dim pesqusaConfiguracao As String
-        pesqusaConfiguracao = "SELECT * FROM tblCupomVenda  (NOLOCK) where MesaComanda like @MesaComanda + '%'"
+        Dim pesqusaCupomVenda As String
+        pesqusaCupomVenda = "SELECT * FROM tblCupomVenda  (NOLOCK) where MesaComanda like @MesaComanda + '%'"
 
         con = New SqlClient.SqlConnection(strCon)
-        Cmd = New SqlClient.SqlCommand(pesqusaConfiguracao, con)
+        Cmd = New SqlClient.SqlCommand(pesqusaCupomVenda, con)
         Cmd.Parameters.AddWithValue("@MesaComanda", txbPesquisar.Text)
 
         Try
